@@ -9,7 +9,7 @@ Imports Mono.Data.Sqlite
 ''' </summary>
 Public Class TestDatabase
 
-   Public ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
+   Private ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
    Private ReadOnly _ConnectionString As String = "Data Source=" & Path.Combine(Folder, "salary.db")
 
    Public Sub New()
@@ -21,19 +21,18 @@ Public Class TestDatabase
    End Sub
 
    ''' <summary>
-   ''' Runs the SQL with the values bound to @p0, @p1, ... in turn; answers the first column of the
-   ''' first row.
+   ''' Runs the SQL with the values bound to @p0, @p1, ... in turn.
    ''' </summary>
-   Public Function Execute(ByVal sql As String, ByVal ParamArray values() As Object) As Object
+   Public Sub Execute(ByVal sql As String, ByVal ParamArray values() As Object)
       Using connection As New SqliteConnection(_ConnectionString), command As SqliteCommand = connection.CreateCommand()
          connection.Open()
          command.CommandText = sql
          For i As Integer = 0 To values.Length - 1
             command.Parameters.AddWithValue("@p" & i, values(i))
          Next
-         Return command.ExecuteScalar()
+         command.ExecuteNonQuery()
       End Using
-   End Function
+   End Sub
 
    Public Sub AddGroup(ByVal id As Integer, ByVal name As String, ByVal status As Boolean)
       Execute("INSERT INTO [Group] VALUES (@p0, @p1, @p2)", id, name, status)
