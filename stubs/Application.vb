@@ -1,5 +1,6 @@
 ' Stand-in for the framework's application start-up: raises the start-up events in turn, then runs
-' the first registered form as the main window.
+' the first registered form as the main window. An exception on the UI thread raises
+' UnhandledExceptionFound, then its message is shown.
 Imports System.Windows.Forms
 
 Namespace Application
@@ -20,7 +21,10 @@ Namespace Application
          RaiseEvent ShowLoginAndInitializeForm(New ShowLoginAndInitFormEventArgs())
 
          AddHandler System.Windows.Forms.Application.ThreadException, _
-            Sub(sender, e) RaiseEvent UnhandledExceptionFound(New UnhandledExceptionFoundEventArgs(e.Exception))
+            Sub(sender, e)
+               RaiseEvent UnhandledExceptionFound(New UnhandledExceptionFoundEventArgs(e.Exception))
+               MessageBox.Show(e.Exception.Message, "Unhandled exception", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            End Sub
          System.Windows.Forms.Application.Run(CType(Activator.CreateInstance(init.Forms(0)), Form))
       End Sub
 

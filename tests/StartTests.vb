@@ -1,4 +1,6 @@
 Imports System.IO
+Imports System.Windows.Forms
+Imports MicroFour.StrataFrame.Application
 Imports Xunit
 
 Public Class StartTests
@@ -29,6 +31,50 @@ Public Class StartTests
             If Not program.HasExited Then program.Kill()
          End Try
       End Using
+   End Sub
+
+   ''' <summary>
+   ''' Started with AppMain's InitApplication and no Group table: "Fill All Groups" fails on the UI
+   ''' thread, and the failure is shown in a message box, not as an empty grid.
+   ''' </summary>
+   <Fact>
+   Public Sub AFailedFillOnTheUIThread_IsShownInAMessageBox()
+      Dim database As New TestDatabase()
+      database.Execute("DROP TABLE [Group]")
+      Dim initialize As StrataFrameApplication.InitializingApplicationEventHandler = CType([Delegate].CreateDelegate( _
+         GetType(StrataFrameApplication.InitializingApplicationEventHandler), GetType(AppMain), "InitApplication"), _
+         StrataFrameApplication.InitializingApplicationEventHandler)
+      Dim shown As New List(Of String)
+      Dim click As New Timer() With {.Interval = 100}
+      Dim watch As New Timer() With {.Interval = 100}
+      AddHandler click.Tick, Sub()
+                                click.Stop()
+                                watch.Start()
+                                Dim main As Form1 = Application.OpenForms.OfType(Of Form1)().Single()
+                                ' As the message loop hands on an exception from a click.
+                                Try
+                                   main.Button1.PerformClick()
+                                Catch ex As Exception
+                                   Application.OnThreadException(ex)
+                                End Try
+                                main.Close()
+                             End Sub
+      AddHandler watch.Tick, Sub()
+                                For Each box As Form In Application.OpenForms.Cast(Of Form)().Where(Function(f) Not TypeOf f Is Form1).ToList()
+                                   shown.Add(box.Text)
+                                   box.Close()
+                                Next
+                             End Sub
+
+      AddHandler StrataFrameApplication.InitializingApplication, initialize
+      click.Start()
+      Try
+         StrataFrameApplication.RunApplication()
+      Finally
+         watch.Stop()
+         RemoveHandler StrataFrameApplication.InitializingApplication, initialize
+      End Try
+      Assert.Equal(New String() {"Unhandled exception"}, shown)
    End Sub
 
 End Class
