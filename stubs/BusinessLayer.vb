@@ -118,7 +118,8 @@ Namespace Business
 
       ''' <summary>
       ''' Checks the rules on every changed row and, while none is broken, writes those rows back to
-      ''' TableName, found by PrimaryKeyFields, with every value as a parameter.
+      ''' TableName, found by PrimaryKeyFields, with every value as a parameter. A row that is no
+      ''' longer there throws, and nothing is written.
       ''' </summary>
       Public Sub Save()
          Dim changed As New List(Of DataRow)
@@ -149,7 +150,8 @@ Namespace Business
                   For Each field As String In PrimaryKeyFields
                      AddParameter(command, "Key_" & field, field, row(field, DataRowVersion.Original))
                   Next
-                  command.ExecuteNonQuery()
+                  If command.ExecuteNonQuery() = 0 Then _
+                     Throw New DBConcurrencyException("No row of " & TableName & " has this row's key any more.")
                End Using
             Next
             transaction.Commit()

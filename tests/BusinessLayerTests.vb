@@ -28,6 +28,20 @@ Public Class BusinessLayerTests
       Assert.Equal(New Object() {"Alpha", "Renamed"}, GroupNames())
    End Sub
 
+   <Fact>
+   Public Sub Save_OfARowThatIsNoLongerInTheDatabase_ThrowsAndWritesNothing()
+      Dim groups As New GroupBO()
+      groups.FillDataTable("SELECT * FROM [group]")
+      _Database.Execute("DELETE FROM [Group] WHERE GroupId = 2")
+      groups.GroupName = "Renamed"
+      groups.CurrentRow = groups.CurrentDataTable.Rows(1)
+      groups.GroupName = "Gone"
+
+      Assert.Throws(Of DBConcurrencyException)(Sub() groups.Save())
+      Assert.Equal(New Object() {"Alpha"}, GroupNames())
+      Assert.Equal(DataRowState.Modified, groups.CurrentRow.RowState)
+   End Sub
+
    ''' <summary>
    ''' Breaks a rule on GroupName while BreakRule is set, and notes the name each check sees.
    ''' </summary>
