@@ -19,6 +19,8 @@ Namespace Business
 
       Public Sub New(ByVal container As IContainer)
          MyBase.New(container)
+         ' The rows are the business object's: a grid may edit them, not remove them.
+         _Rows.AllowRemove = False
          DataSource = _Rows
       End Sub
 

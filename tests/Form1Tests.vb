@@ -69,4 +69,18 @@ Public Class Form1Tests
                    rows.Cast(Of DataRow)().Select(Function(r) r.RowState).ToArray())
    End Sub
 
+   <Fact>
+   Public Sub TheDeleteKeyOnAGroupRow_LeavesTheGridShowingEveryRowOfTheBusinessObject()
+      _Database.AddGroup(1, "Alpha", True)
+      _Database.AddGroup(2, "Beta", False)
+      _Form.Button1.PerformClick()
+
+      Dim grid As DataGridView = _Form.DataGridView1
+      grid.Rows(1).Selected = True
+      GetType(DataGridView).GetMethod("ProcessDeleteKey", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic) _
+         .Invoke(grid, New Object() {Keys.Delete})
+
+      Assert.Equal(_Form.GroupBO1.CurrentDataTable.Rows.Count, Cells(grid).Count)
+   End Sub
+
 End Class
