@@ -382,8 +382,8 @@ Public Class GroupOrganizationBO
         _FieldNativeDbTypes = New Dictionary(Of String, Integer)(2)
         ' Both key columns use the same native type code. Keep it in step with the Byte DbType
         ' above.
-        _FieldNativeDbTypes.Add("GroupId", 20)
-        _FieldNativeDbTypes.Add("OrganizationId", 20)
+        _FieldNativeDbTypes.Add("GroupId", CInt(SqlDbType.TinyInt))
+        _FieldNativeDbTypes.Add("OrganizationId", CInt(SqlDbType.TinyInt))
         ' This is left empty, so neither field has a permission key.
         _FieldPermissionKeys = New Dictionary(Of String, String)(2)
 
