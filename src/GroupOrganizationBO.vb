@@ -137,8 +137,8 @@ Public Class GroupOrganizationBO
         Dim dcols(1) As DataColumn
         ' Column names come from the enum's ToString, so renaming an enum member renames the
         ' column. Byte limits each id to 0 to 255.
-        dcols(0) = New DataColumn(GroupOrganizationBOFieldNames.GroupId.ToString, GetType(Byte))
-        dcols(1) = New DataColumn(GroupOrganizationBOFieldNames.OrganizationId.ToString, GetType(Byte))
+        dcols(GroupOrganizationBOFieldNames.GroupId) = New DataColumn(GroupOrganizationBOFieldNames.GroupId.ToString, GetType(Byte))
+        dcols(GroupOrganizationBOFieldNames.OrganizationId) = New DataColumn(GroupOrganizationBOFieldNames.OrganizationId.ToString, GetType(Byte))
         Return dcols
     End Function
 

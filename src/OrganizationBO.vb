@@ -141,22 +141,22 @@ Imports MicroFour.StrataFrame.UI.Windows.Forms
          Dim Columns(15) As System.Data.DataColumn
          ' Byte limits the id to 0 through 255. The type must agree with the OrganizationId
          ' property, its descriptor, DbType.Byte and the field length of 1.
-         Columns(0) = New System.Data.DataColumn("OrganizationId", GetType(Byte))
-         Columns(1) = New System.Data.DataColumn("OrganizationName", GetType(String))
-         Columns(2) = New System.Data.DataColumn("OrganizationShortName", GetType(String))
-         Columns(3) = New System.Data.DataColumn("OrganizationAddressLine1", GetType(String))
-         Columns(4) = New System.Data.DataColumn("OrganizationAddressLine2", GetType(String))
-         Columns(5) = New System.Data.DataColumn("OrganizationAddressCity", GetType(String))
-         Columns(6) = New System.Data.DataColumn("OrganizationAddressState", GetType(String))
-         Columns(7) = New System.Data.DataColumn("OrganizationAddressCountry", GetType(String))
-         Columns(8) = New System.Data.DataColumn("OrganizationAddressZip", GetType(String))
-         Columns(9) = New System.Data.DataColumn("OrganizationWebsite", GetType(String))
-         Columns(10) = New System.Data.DataColumn("OrganizationEmail", GetType(String))
-         Columns(11) = New System.Data.DataColumn("OrganizationContactName", GetType(String))
-         Columns(12) = New System.Data.DataColumn("OrganizationTelephone", GetType(String))
-         Columns(13) = New System.Data.DataColumn("OrganizationCellPhone", GetType(String))
-         Columns(14) = New System.Data.DataColumn("OrganizationFax", GetType(String))
-         Columns(15) = New System.Data.DataColumn("OrganizationStatus", GetType(Boolean))
+         Columns(OrganizationBOFieldNames.OrganizationId) = New System.Data.DataColumn("OrganizationId", GetType(Byte))
+         Columns(OrganizationBOFieldNames.OrganizationName) = New System.Data.DataColumn("OrganizationName", GetType(String))
+         Columns(OrganizationBOFieldNames.OrganizationShortName) = New System.Data.DataColumn("OrganizationShortName", GetType(String))
+         Columns(OrganizationBOFieldNames.OrganizationAddressLine1) = New System.Data.DataColumn("OrganizationAddressLine1", GetType(String))
+         Columns(OrganizationBOFieldNames.OrganizationAddressLine2) = New System.Data.DataColumn("OrganizationAddressLine2", GetType(String))
+         Columns(OrganizationBOFieldNames.OrganizationAddressCity) = New System.Data.DataColumn("OrganizationAddressCity", GetType(String))
+         Columns(OrganizationBOFieldNames.OrganizationAddressState) = New System.Data.DataColumn("OrganizationAddressState", GetType(String))
+         Columns(OrganizationBOFieldNames.OrganizationAddressCountry) = New System.Data.DataColumn("OrganizationAddressCountry", GetType(String))
+         Columns(OrganizationBOFieldNames.OrganizationAddressZip) = New System.Data.DataColumn("OrganizationAddressZip", GetType(String))
+         Columns(OrganizationBOFieldNames.OrganizationWebsite) = New System.Data.DataColumn("OrganizationWebsite", GetType(String))
+         Columns(OrganizationBOFieldNames.OrganizationEmail) = New System.Data.DataColumn("OrganizationEmail", GetType(String))
+         Columns(OrganizationBOFieldNames.OrganizationContactName) = New System.Data.DataColumn("OrganizationContactName", GetType(String))
+         Columns(OrganizationBOFieldNames.OrganizationTelephone) = New System.Data.DataColumn("OrganizationTelephone", GetType(String))
+         Columns(OrganizationBOFieldNames.OrganizationCellPhone) = New System.Data.DataColumn("OrganizationCellPhone", GetType(String))
+         Columns(OrganizationBOFieldNames.OrganizationFax) = New System.Data.DataColumn("OrganizationFax", GetType(String))
+         Columns(OrganizationBOFieldNames.OrganizationStatus) = New System.Data.DataColumn("OrganizationStatus", GetType(Boolean))
          Return Columns
      End Function
 
