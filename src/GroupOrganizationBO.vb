@@ -363,29 +363,29 @@ Public Class GroupOrganizationBO
         _PropertyDescriptors.Add("GroupId", New GroupOrganizationBO.Field_GroupId_Descriptor)
         _PropertyDescriptors.Add("OrganizationId", New GroupOrganizationBO.Field_OrganizationId_Descriptor)
 
-        _AllFieldsList = New List(Of String)(2)
+        _AllFieldsList = New List(Of String)(CInt(GroupOrganizationBOFieldNames.CUSTOM_FIELD))
         _AllFieldsList.Add("GroupId")
         _AllFieldsList.Add("OrganizationId")
-        _FieldDbTypes = New Dictionary(Of String, System.Data.DbType)(2)
+        _FieldDbTypes = New Dictionary(Of String, System.Data.DbType)(CInt(GroupOrganizationBOFieldNames.CUSTOM_FIELD))
         _FieldDbTypes.Add("GroupId", System.Data.DbType.Byte)
         _FieldDbTypes.Add("OrganizationId", System.Data.DbType.Byte)
         ' This holds three entries, unlike the two-entry dictionaries, because CUSTOM_FIELD is
         ' registered alongside the two columns.
-        _FieldEnums = New BusinessLayerFieldEnumDictionary(3)
+        _FieldEnums = New BusinessLayerFieldEnumDictionary(CInt(GroupOrganizationBOFieldNames.CUSTOM_FIELD) + 1)
         _FieldEnums.Add("GroupId", GroupOrganizationBOFieldNames.GroupId)
         _FieldEnums.Add("OrganizationId", GroupOrganizationBOFieldNames.OrganizationId)
         _FieldEnums.Add("CUSTOM_FIELD", GroupOrganizationBOFieldNames.CUSTOM_FIELD)
-        _FieldLengths = New Dictionary(Of String, Integer)(2)
+        _FieldLengths = New Dictionary(Of String, Integer)(CInt(GroupOrganizationBOFieldNames.CUSTOM_FIELD))
         ' Each key is a single byte.
         _FieldLengths.Add("GroupId", 1)
         _FieldLengths.Add("OrganizationId", 1)
-        _FieldNativeDbTypes = New Dictionary(Of String, Integer)(2)
+        _FieldNativeDbTypes = New Dictionary(Of String, Integer)(CInt(GroupOrganizationBOFieldNames.CUSTOM_FIELD))
         ' Both key columns use the same native type code. Keep it in step with the Byte DbType
         ' above.
         _FieldNativeDbTypes.Add("GroupId", CInt(SqlDbType.TinyInt))
         _FieldNativeDbTypes.Add("OrganizationId", CInt(SqlDbType.TinyInt))
         ' This is left empty, so neither field has a permission key.
-        _FieldPermissionKeys = New Dictionary(Of String, String)(2)
+        _FieldPermissionKeys = New Dictionary(Of String, String)(CInt(GroupOrganizationBOFieldNames.CUSTOM_FIELD))
 
     End Sub
 

@@ -1003,7 +1003,7 @@ Imports MicroFour.StrataFrame.UI.Windows.Forms
          _PropertyDescriptors.Add("OrganizationStatus", New Field_OrganizationStatus_Descriptor)
 
          ' Names are added in column order, matching AllFieldNames.
-         _AllFieldsList = New System.Collections.Generic.List(Of String)(16)
+         _AllFieldsList = New System.Collections.Generic.List(Of String)(CInt(OrganizationBOFieldNames.CUSTOM_FIELD))
          _AllFieldsList.Add("OrganizationId")
          _AllFieldsList.Add("OrganizationName")
          _AllFieldsList.Add("OrganizationShortName")
@@ -1021,7 +1021,7 @@ Imports MicroFour.StrataFrame.UI.Windows.Forms
          _AllFieldsList.Add("OrganizationFax")
          _AllFieldsList.Add("OrganizationStatus")
 
-         _FieldDbTypes = New System.Collections.Generic.Dictionary(Of String, DbType)(16)
+         _FieldDbTypes = New System.Collections.Generic.Dictionary(Of String, DbType)(CInt(OrganizationBOFieldNames.CUSTOM_FIELD))
          _FieldDbTypes.Add("OrganizationId", DbType.Byte)
          _FieldDbTypes.Add("OrganizationName", DbType.AnsiString)
          _FieldDbTypes.Add("OrganizationShortName", DbType.AnsiString)
@@ -1042,7 +1042,7 @@ Imports MicroFour.StrataFrame.UI.Windows.Forms
          _FieldDbTypes.Add("OrganizationStatus", DbType.Boolean)
 
          ' A capacity of 17 covers the 16 columns plus CUSTOM_FIELD.
-         _FieldEnums = New BusinessLayerFieldEnumDictionary(17)
+         _FieldEnums = New BusinessLayerFieldEnumDictionary(CInt(OrganizationBOFieldNames.CUSTOM_FIELD) + 1)
          _FieldEnums.Add("OrganizationId", OrganizationBOFieldNames.OrganizationId)
          _FieldEnums.Add("OrganizationName", OrganizationBOFieldNames.OrganizationName)
          _FieldEnums.Add("OrganizationShortName", OrganizationBOFieldNames.OrganizationShortName)
@@ -1063,7 +1063,7 @@ Imports MicroFour.StrataFrame.UI.Windows.Forms
          ' entries while the other tables hold 16.
          _FieldEnums.Add("CUSTOM_FIELD", OrganizationBOFieldNames.CUSTOM_FIELD)
 
-         _FieldLengths = New System.Collections.Generic.Dictionary(Of String, Integer)(16)
+         _FieldLengths = New System.Collections.Generic.Dictionary(Of String, Integer)(CInt(OrganizationBOFieldNames.CUSTOM_FIELD))
          _FieldLengths.Add("OrganizationId", 1)
          _FieldLengths.Add("OrganizationName", 100)
          _FieldLengths.Add("OrganizationShortName", 50)
@@ -1083,7 +1083,7 @@ Imports MicroFour.StrataFrame.UI.Windows.Forms
          _FieldLengths.Add("OrganizationFax", 50)
          _FieldLengths.Add("OrganizationStatus", 1)
 
-         _FieldNativeDbTypes = New System.Collections.Generic.Dictionary(Of String, Integer)(16)
+         _FieldNativeDbTypes = New System.Collections.Generic.Dictionary(Of String, Integer)(CInt(OrganizationBOFieldNames.CUSTOM_FIELD))
          ' These codes are kept per column alongside _FieldDbTypes, so a change to a column's type
          ' touches both tables.
          _FieldNativeDbTypes.Add("OrganizationId", CInt(SqlDbType.TinyInt))
@@ -1104,7 +1104,7 @@ Imports MicroFour.StrataFrame.UI.Windows.Forms
          _FieldNativeDbTypes.Add("OrganizationStatus", CInt(SqlDbType.Bit))
 
          ' No entries are added, so no field carries a permission key of its own.
-         _FieldPermissionKeys = New System.Collections.Generic.Dictionary(Of String, String)(16)
+         _FieldPermissionKeys = New System.Collections.Generic.Dictionary(Of String, String)(CInt(OrganizationBOFieldNames.CUSTOM_FIELD))
      End Sub
 
 #End Region
